@@ -128,6 +128,27 @@ Partial Public Class DrumForm1
             DisplayForm1()
         End If
     End Sub
+    ''' <summary>
+    ''' Loads PatternFile: the header "BPM.Beats.Name" into the pattern settings, and each channel
+    ''' line "CHn.level.level..." into that channel's hit array and the editor.
+    ''' </summary>
+    Private Sub LoadPattern()
+        ReadPatternFile()
+        PatternFileArray = Split(PatternArray(0), ".") ' Get Pattern BPM, Beats and Name
+        PatternBPM = PatternFileArray(0)
+        PatternBeatsPerMeasure = PatternFileArray(1)
+        PatternName = PatternFileArray(2)
+        For Channel As Integer = 1 To Channels
+            Dim Hits As Integer() = ChannelHitArray(Channel)
+            TempArray = Split(PatternArray(Channel), ".")
+            For Hit As Integer = 1 To m_hits
+                ' A line with fewer fields leaves the hits after its end silent.
+                If Hit <= TempArray.GetUpperBound(0) Then Hits(Hit) = Val(TempArray(Hit)) Else Hits(Hit) = 0
+                m_volumes((Channel - 1) * m_hits + Hit - 1) = Hits(Hit)
+            Next
+        Next
+        Me.Invalidate()
+    End Sub
     ' Reads Pattern File, but make sure PatternFile is created first
     Private Sub ReadPatternFile()
         f4.TextBox1.Text = ""

@@ -628,4 +628,127 @@ Partial Public Class DrumForm1
 
     End Sub
 
+#Region "Pattern editor"
+
+    ''' <summary>
+    ''' The lines between the banks, as start and end points, and the places of the beat numbers
+    ''' above the banks.
+    ''' </summary>
+    Private Sub InitPoints()
+        ReDim m_lines(gapCount * 2 - 1)
+        ReDim m_strings(m_banks - 1)
+        For Bank As Integer = 0 To m_banks - 1
+            m_strings(Bank) = New Point(3 + Bank * s_bankWidth, 8)
+            If Bank > 0 Then
+                m_lines((Bank - 1) * 2) = New Point(2 + Bank * s_bankWidth, 22)
+                m_lines((Bank - 1) * 2 + 1) = New Point(2 + Bank * s_bankWidth, 22 + 57 * (Tracks - 1) + 50)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' One box a hit: channel N's row stands beside its volume slider, and its 96 hits sit in 4
+    ''' banks of one beat each, above ProgressBarPlay.
+    ''' </summary>
+    Private Sub InitVolumeBounds()
+        Dim BoxWidth As Integer = (s_bankWidth - 2) \ HitsPerBeat
+        For i As Integer = 0 To ArraySize
+            Dim Hit As Integer = i Mod m_hits
+            m_volumeBounds(i) = New Rectangle(3 + (Hit \ HitsPerBeat) * s_bankWidth + (Hit Mod HitsPerBeat) * BoxWidth,
+                                              22 + 57 * (i \ m_hits), BoxWidth, 50)
+        Next
+    End Sub
+
+    Private Function ChannelHitArray(ByVal Channel As Integer) As Integer()
+        Select Case Channel
+            Case 1
+                Return CH1HitArray
+            Case 2
+                Return CH2HitArray
+            Case 3
+                Return CH3HitArray
+            Case 4
+                Return CH4HitArray
+            Case 5
+                Return CH5HitArray
+            Case 6
+                Return CH6HitArray
+            Case 7
+                Return CH7HitArray
+            Case 8
+                Return CH8HitArray
+            Case Else
+                Return CH9HitArray
+        End Select
+    End Function
+
+    Private Sub DrumForm1_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
+        g = e.Graphics
+        For i As Integer = 0 To ArraySize
+            Dim Bounds As Rectangle = m_volumeBounds(i)
+            ' The bar rises level / 5 of the box.
+            Dim BarHeight As Integer = Bounds.Height * m_volumes(i) \ 5
+            If i = m_selected Then
+                g.FillRectangle(m_selectedBackgroundBrush, Bounds)
+                g.FillRectangle(m_selectedForegroundBrush, Bounds.X, Bounds.Bottom - BarHeight, Bounds.Width, BarHeight)
+            Else
+                g.FillRectangle(m_volumeBackgroundBrush, Bounds)
+                g.FillRectangle(m_volumeForegroundBrush, Bounds.X, Bounds.Bottom - BarHeight, Bounds.Width, BarHeight)
+            End If
+            g.DrawRectangle(m_borderPen, Bounds)
+        Next
+        For i As Integer = 0 To gapCount - 1
+            g.DrawLine(m_borderPen, m_lines(i * 2), m_lines(i * 2 + 1))
+        Next
+        For i As Integer = 0 To m_banks - 1
+            g.DrawString((i + 1).ToString, m_textFont, m_textBrush, m_strings(i))
+        Next
+    End Sub
+
+    Private Sub DrumForm1_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseDown
+        For i As Integer = 0 To ArraySize
+            If m_volumeBounds(i).Contains(e.Location) Then
+                m_selected = i
+                Me.Invalidate(m_volumeBounds(i))
+                SetHitLevel(e.Y)
+                Exit For
+            End If
+        Next
+    End Sub
+
+    Private Sub DrumForm1_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseMove
+        If m_selected <> -1 Then SetHitLevel(e.Y)
+    End Sub
+
+    Private Sub DrumForm1_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseUp
+        If m_selected <> -1 Then
+            Me.Invalidate(m_volumeBounds(m_selected))
+            m_selected = -1
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Sets the selected hit's level from the pointer's height in its box, 5 at the top and 0 at
+    ''' the bottom, in the editor, the channel's hit array and its PatternArray line.
+    ''' </summary>
+    Private Sub SetHitLevel(ByVal Y As Integer)
+        Dim Bounds As Rectangle = m_volumeBounds(m_selected)
+        Dim Level As Integer = Math.Max(0, Math.Min(5, CInt(Math.Round((Bounds.Bottom - Y) * 5 / Bounds.Height))))
+        If Level = m_volumes(m_selected) Then Exit Sub
+        m_volumes(m_selected) = Level
+        Dim Channel As Integer = m_selected \ m_hits + 1
+        Dim Hits As Integer() = ChannelHitArray(Channel)
+        Hits(m_selected Mod m_hits + 1) = Level
+        PatternArray(Channel) = "CH" & Channel
+        For Hit As Integer = 1 To m_hits
+            PatternArray(Channel) &= "." & Hits(Hit)
+        Next
+        Me.Invalidate(Bounds)
+        EditPatternOn = True
+        f2.TextBoxPatternName.BackColor = BackGroundColor2
+        ControlsOn()
+    End Sub
+
+#End Region
+
 End Class
