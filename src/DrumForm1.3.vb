@@ -7,8 +7,6 @@ Imports Microsoft.VisualBasic
 Partial Public Class DrumForm1
     Inherits System.Windows.Forms.Form
 
-    Private WithEvents f4, f5 As DrumForm4
-
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' set up the Bass sound output using default hardware playback device

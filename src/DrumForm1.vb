@@ -276,6 +276,18 @@ Partial Public Class DrumForm1
     Private Declare Function DrawMenuBar Lib "user32" ( _
            ByVal hwnd As IntPtr) As Boolean
 
+    Public Sub DisableCloseButton(ByVal hwnd As IntPtr)
+        ' Retrieve the handle of the menu.
+        Dim hMenu As IntPtr = GetSystemMenu(hwnd, False)
+        ' Get the Count of the menu items
+        Dim menuItemCount As Integer = GetMenuItemCount(hMenu)
+        ' Remove Close and separator from the System menu, the last item first.
+        RemoveMenu(hMenu, menuItemCount - 1, MF_BYPOSITION Or MF_DISABLED)
+        RemoveMenu(hMenu, menuItemCount - 2, MF_BYPOSITION Or MF_DISABLED)
+        ' Call DrawMenuBar to redraw the menu bar to reflect the changes.
+        DrawMenuBar(hwnd)
+    End Sub
+
     '##############################################################################
 
     'User message boxes
