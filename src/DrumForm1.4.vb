@@ -158,11 +158,11 @@ Partial Public Class DrumForm1
             Case 8 ' Channel 8
                 Bass.BASS_ChannelSetAttribute(PlayChannel8, BASSAttribute.BASS_ATTRIB_VOL, (tbCH8Volume.Value / 100))
                 Ch8MasterVolume = tbCH8Volume.Value / 100
-                LabelCh7Volume.Text = "Volume: " & tbCH8Volume.Value.ToString & "%" ' update % slider value title
+                LabelCh8Volume.Text = "Volume: " & tbCH8Volume.Value.ToString & "%" ' update % slider value title
             Case 9 ' Channel 9
                 Bass.BASS_ChannelSetAttribute(PlayChannel9, BASSAttribute.BASS_ATTRIB_VOL, (tbCH9Volume.Value / 100))
                 Ch9MasterVolume = tbCH9Volume.Value / 100
-                LabelCh7Volume.Text = "Volume: " & tbCH9Volume.Value.ToString & "%" ' update % slider value title
+                LabelCh9Volume.Text = "Volume: " & tbCH9Volume.Value.ToString & "%" ' update % slider value title
             Case 10 ' Reserved for "ALL CHANNELS"
             Case Else
                 f4.TextBox1.AppendText("Error: Volume slider tag error" & vbCrLf)
