@@ -101,6 +101,15 @@ Public MustInherit Class Ui
         End Try
     End Sub
 
+    ''' <summary>Raises an event of a control, as the user's action would, answering its dialogs.</summary>
+    Protected Sub Raise(target As Control, name As String, args As EventArgs, ParamArray files() As String)
+        Answer(Sub() target.GetType().GetMethod("On" & name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {args}), files)
+    End Sub
+
+    Protected Sub Click(target As Control, ParamArray files() As String)
+        Answer(Sub() CObj(target).PerformClick(), files)
+    End Sub
+
     Private Shared Function AllControls(parent As Control) As List(Of Control)
         Dim found As New List(Of Control)
         For Each child As Control In parent.Controls
