@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Text.RegularExpressions
 
 Public Class PatternTests
     Inherits Ui
@@ -145,8 +144,7 @@ Public Class PatternTests
         Dim progress As Integer = CType(Ctl("ProgressBarPlay"), ProgressBar).Value
         Click(Ctl("ButtonStopPattern", F2))
         Pump(2000, Function() Ctl("ButtonPlayPattern", F2).Enabled)
-        Dim hits = Plays().Select(Function(line) Regex.Match(line, "^([\d.]+) ms: channel (\d+), \d+ bytes, volume ([\d.]+)")).
-                           Select(Function(m) New With {.Ms = Double.Parse(m.Groups(1).Value), .Channel = CInt(m.Groups(2).Value), .Volume = m.Groups(3).Value}).ToList()
+        Dim hits As List(Of Play) = Plays()
         ' Hit 1: kick 5, hat 3 and cymbal 2; then the hat alone at hit 13, 24 hits (250 ms) later.
         Assert.Equal({Field("PlayChannel1"), Field("PlayChannel3"), Field("PlayChannel9")}, hits.Take(3).Select(Function(h) CObj(h.Channel)))
         Assert.Equal({"1.00", "0.60", "0.40"}, hits.Take(3).Select(Function(h) h.Volume))

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Text.RegularExpressions
 
 Public Class SequenceTests
     Inherits Ui
@@ -152,8 +151,7 @@ Public Class SequenceTests
         Pump(1500)
         Click(Ctl("ButtonStopSequence", F2))
         Pump(2000, Function() Ctl("ButtonPlaySequence", F2).Enabled)
-        Dim hits = Plays().Select(Function(line) Regex.Match(line, "^([\d.]+) ms: channel (\d+),")).
-                           Select(Function(m) New With {.Ms = Double.Parse(m.Groups(1).Value), .Channel = CInt(m.Groups(2).Value)}).ToList()
+        Dim hits As List(Of Play) = Plays()
         ' At 200 BPM a hit lasts 12.5 ms: Pattern1's hat comes 12 hits after its first, and Two's tom
         ' 96 hits after it, with nothing of Two before.
         Dim tom As Integer = Field("PlayChannel5")

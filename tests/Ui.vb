@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Reflection
+Imports System.Text.RegularExpressions
 Imports Un4seen.Bass
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -128,11 +129,18 @@ Public MustInherit Class Ui
         Loop
     End Sub
 
-    ''' <summary>The lines that the sound device wrote for each play since the last call.</summary>
-    Protected Function Plays() As List(Of String)
-        Dim lines As List(Of String) = Output.ToString().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.Contains(" ms: channel ")).ToList()
+    Protected Class Play
+        Public Ms As Double
+        Public Channel As Integer
+        Public Volume As String
+    End Class
+
+    ''' <summary>The plays that the sound device wrote to standard output since the last call.</summary>
+    Protected Function Plays() As List(Of Play)
+        Dim found As List(Of Play) = Regex.Matches(Output.ToString(), "^([\d.]+) ms: channel (\d+), \d+ bytes, volume ([\d.]+)", RegexOptions.Multiline).Cast(Of Match)().
+            Select(Function(m) New Play With {.Ms = Double.Parse(m.Groups(1).Value), .Channel = CInt(m.Groups(2).Value), .Volume = m.Groups(3).Value}).ToList()
         Output.GetStringBuilder().Clear()
-        Return lines
+        Return found
     End Function
 
 End Class
