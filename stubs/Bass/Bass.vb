@@ -16,7 +16,6 @@ Namespace Un4seen.Bass
 
     <Flags()>
     Public Enum BASSFlag
-        BASS_DEFAULT = 0
         BASS_STREAM_DECODE = &H200000
     End Enum
 
