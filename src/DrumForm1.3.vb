@@ -206,12 +206,12 @@ Partial Public Class DrumForm1
         tbCH8Volume.Enabled = True
         tbCH9Volume.Enabled = True
         ProgressBarPlay.Value = 0
-        MainPatternArrayLength = MainPatternArray.GetUpperBound(0)
-        ProgressBarPlay.Maximum = MainPatternArrayLength
         ' The pattern tempo must be set before TicksInfo, because DoWork reads MSTicks from it.
         BPM = PatternBPM
         TicksInfo()
         CreatePlaybackArray()
+        MainPatternArrayLength = MainPatternArray.GetUpperBound(0)
+        ProgressBarPlay.Maximum = MainPatternArrayLength
         ' Assigning to a WithEvents field reattaches the Handles methods to the new worker.
         BackGroundWorker1 = New System.ComponentModel.BackgroundWorker
         BackGroundWorker1.WorkerReportsProgress = True

@@ -161,4 +161,22 @@ Public Class PatternTests
         Assert.Empty(Plays())
     End Sub
 
+    <Fact>
+    Public Sub PlayPattern_OfThreeBeats_RepeatsItsWholeMeasure()
+        Start()
+        Dim lines As String() = File.ReadAllLines(Pattern1)
+        lines(0) = "200.3.Three"
+        File.WriteAllLines(Path.Combine(Temp, "Three.pat"), lines)
+        LoadPattern(Path.Combine(Temp, "Three.pat"))
+        Plays()
+        Click(Ctl("ButtonPlayPattern", F2))
+        Pump(2000)
+        Click(Ctl("ButtonStopPattern", F2))
+        Pump(2000, Function() Ctl("ButtonPlayPattern", F2).Enabled)
+        ' The kick sounds on hits 1, 49 and 61, then on hit 1 again after 72 hits of 12.5 ms.
+        Dim kicks As List(Of Play) = Plays().Where(Function(h) h.Channel = Field("PlayChannel1")).ToList()
+        Assert.InRange(kicks.Count, 6, 9)
+        Assert.InRange(kicks(3).Ms - kicks(0).Ms, 890, 910)
+    End Sub
+
 End Class
