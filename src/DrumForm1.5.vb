@@ -298,10 +298,12 @@ Partial Public Class DrumForm1
             SequenceBeatsPerMeasure = BeatsPerMeasure
             SequenceData = SequenceBPM & "." & SequenceBeatsPerMeasure & ".Enter Sequence Name"
             ' The placeholder keeps row 0 reserved for the sequence header before any pattern is
-            ' added, e.g. "120.4.Enter Sequence Name".
-            f3.ListBoxSequence0.Items.Insert(0, SequenceData)
-            f3.ListBoxSequence1.Items.Insert(0, SequenceData)
-            f3.ListBoxSequence2.Items.Insert(0, SequenceData)
+            ' added, e.g. "120.4.Enter Sequence Name". Lists that already hold a header keep it.
+            If f3.ListBoxSequence0.Items.Count = 0 Then
+                f3.ListBoxSequence0.Items.Insert(0, SequenceData)
+                f3.ListBoxSequence1.Items.Insert(0, SequenceData)
+                f3.ListBoxSequence2.Items.Insert(0, SequenceData)
+            End If
             MsgBox("Please Enter a Sequence Name")
         End If
 
@@ -319,8 +321,8 @@ Partial Public Class DrumForm1
         End If
 
         f3.ListBoxSequence0.Items.Add(PatternName)
-        ' PatternFile2 is the bare file name taken when a pattern was loaded through the dialog.
-        f3.ListBoxSequence1.Items.Add(PatternFile2)
+        ' The bare file name of the pattern last loaded or saved.
+        f3.ListBoxSequence1.Items.Add(System.IO.Path.GetFileName(PatternFile))
         f3.ListBoxSequence2.Items.Add(PatternFile)
         f4.TextBox1.AppendText(vbNewLine)
         AddSequenceOn = True
@@ -329,6 +331,7 @@ Partial Public Class DrumForm1
         f2.LabelSequenceBPM.BackColor = BackGroundColor3
         PatternOrSequenceFocus()
         f2.TextBoxSequenceName.BackColor = BackGroundColor2
+        EditSequenceOn = True
         f2.ButtonSaveSequence.Enabled = True
         f3.BringToFront()
     End Sub

@@ -177,6 +177,7 @@ Partial Public Class DrumForm1
 
         ' A paste counts as an unsaved sequence edit, so the name is marked and saving is enabled.
         f2.TextBoxSequenceName.BackColor = BackGroundColor2
+        EditSequenceOn = True
         f2.ButtonSaveSequence.Enabled = True
 
         f3.ToolStripListBox.Text = "Info: Select a pattern and then paste the copied pattern, after that pattern."

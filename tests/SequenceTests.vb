@@ -166,4 +166,47 @@ Public Class SequenceTests
         Assert.Empty(Plays())
     End Sub
 
+    <Fact>
+    Public Sub AddToSequence_WithoutAName_KeepsOneHeaderRow()
+        Start()
+        Click(Ctl("ButtonLoadPattern", F2), Pattern1)
+        Click(Ctl("ButtonAddSequence", F2))
+        Click(Ctl("ButtonAddSequence", F2))
+        Assert.Equal({"120.4.Enter Sequence Name", "Pattern1", "Pattern1"}, Rows(0))
+        Assert.Equal({"120.4.Enter Sequence Name", "Pattern1.pat", "Pattern1.pat"}, Rows(1))
+    End Sub
+
+    <Fact>
+    Public Sub AddToSequence_AfterSavingThePatternUnderANewName_CopiesThatFile()
+        AddTwoPatterns()
+        Dim name As Control = Ctl("TextBoxPatternName", F2)
+        name.Text = "Three"
+        Raise(name, "KeyUp", New KeyEventArgs(Keys.E))
+        Click(Ctl("ButtonSavePattern", F2), Path.Combine(Temp, "Three.pat"))
+        Click(Ctl("ButtonAddSequence", F2))
+        Assert.Equal({"120.4.Song", "Pattern1.pat", "Two.pat", "Three.pat"}, Rows(1))
+        Dim folder As String = Path.Combine(Temp, "Songs")
+        Directory.CreateDirectory(folder)
+        Click(Ctl("ButtonSaveSequence", F2), Path.Combine(folder, "Song.seq"))
+        Assert.Equal("120.4.Three", File.ReadLines(Path.Combine(folder, "Three.pat")).First())
+        Assert.Equal("120.4.Two", File.ReadLines(Path.Combine(folder, "Two.pat")).First())
+    End Sub
+
+    <Fact>
+    Public Sub AddAndPaste_StayUnsavedWhenAPatternRowIsSelected()
+        AddTwoPatterns()
+        Dim folder As String = Path.Combine(Temp, "Songs")
+        Directory.CreateDirectory(folder)
+        For Each edit As String In {"ButtonAddSequence", "ButtonPaste"}
+            Click(Ctl("ButtonSaveSequence", F2), Path.Combine(folder, edit & ".seq"))
+            SelectRow(1)
+            Click(Ctl("ButtonCopy", F3))
+            Click(Ctl(edit, If(edit = "ButtonPaste", CType(F3, Form), F2)))
+            SelectRow(1)
+            Raise(Ctl("ListBoxSequence0", F3), "MouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 20, 0))
+            Assert.True(Ctl("ButtonSaveSequence", F2).Enabled, edit)
+            Assert.Equal(Color.Thistle, Ctl("TextBoxSequenceName", F2).BackColor)
+        Next
+    End Sub
+
 End Class
