@@ -257,7 +257,7 @@ Partial Public Class DrumForm1
     Private Declare Function RemoveMenu Lib "user32" ( _
            ByVal hMenu As IntPtr, _
            ByVal nPosition As Int32, _
-           ByVal wFlags As Int64) As IntPtr
+           ByVal wFlags As Int32) As IntPtr
 
     ''' <summary>
     ''' Passing False returns the window menu for changing; passing True resets it to the default

@@ -10,6 +10,6 @@ void *GetSystemMenu(void *hWnd, int32_t bRevert) { return 0; }
 
 int32_t GetMenuItemCount(void *hMenu) { return 0; }
 
-void *RemoveMenu(void *hMenu, int32_t nPosition, int64_t wFlags) { return 0; }
+void *RemoveMenu(void *hMenu, int32_t nPosition, int32_t wFlags) { return 0; }
 
 int32_t DrawMenuBar(void *hWnd) { return 1; }
