@@ -180,7 +180,7 @@ Partial Public Class DrumForm1
             End If
 
             SequencePatternArrayLength = SequencePatternArray.GetUpperBound(0)
-            f3.ToolStripListBox.Text = SequencePatternArrayLength & " Lines in the sequence pattern"
+            f3.ToolStripListBox.Text = SequencePatternArrayLength + 1 & " Lines in the sequence pattern"
 
         Next i
 

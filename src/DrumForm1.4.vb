@@ -323,6 +323,7 @@ Partial Public Class DrumForm1
             f2.TextBoxDrumKitName.BackColor = BackGroundColor2 ' Set the Kit name background color
             f2.ButtonSaveKit.Enabled = True
         End If
+        Sampleloader.Dispose()
     End Sub
 
     ' ************************ DRUM KIT *********************************
@@ -402,37 +403,36 @@ Partial Public Class DrumForm1
         TextBoxSample9Name.Text = "Channel 9"
 
         Try 'Open text file - Kit file
-            Dim reader As Microsoft.VisualBasic.FileIO.TextFieldParser = My.Computer.FileSystem.OpenTextFieldParser(KitFile)
-            reader.TextFieldType = FileIO.FieldType.Delimited
-            ' The delimiter is the literal text chr(13), so a line normally comes back whole as a
-            ' single field.
-            reader.Delimiters = New String() {"chr(13)"}
-            reader.HasFieldsEnclosedInQuotes = False
-            While Not reader.EndOfData 'Read to end of file
-                Counter = Counter + 1
-                Try
-                    TempArray = reader.ReadFields()
-                    TempString = (TempArray(0))
-                Catch ex As Microsoft.VisualBasic.FileIO.MalformedLineException
-                    f4.TextBox1.AppendText("Error Loading Kit File" & vbCrLf)
-                    Exit Sub
-                End Try
-                ' A blank field still advances Counter, so that slot keeps "Default.wav".
-                If TempString <> "" Then
-                    f4.TextBox1.AppendText(Counter & " - " & TempString & vbCrLf) 'Show Kit file names in text box 1
-                    KitArray(Counter) = TempString
-                Else
-                    MessageBox.Show("Error: Kit name is blank " & vbCrLf & TempString)
-                End If
-            End While
-            reader.Dispose()
+            Using reader As Microsoft.VisualBasic.FileIO.TextFieldParser = My.Computer.FileSystem.OpenTextFieldParser(KitFile)
+                reader.TextFieldType = FileIO.FieldType.Delimited
+                ' The delimiter is the literal text chr(13), so a line normally comes back whole as a
+                ' single field.
+                reader.Delimiters = New String() {"chr(13)"}
+                reader.HasFieldsEnclosedInQuotes = False
+                While Not reader.EndOfData 'Read to end of file
+                    Counter = Counter + 1
+                    Try
+                        TempArray = reader.ReadFields()
+                        TempString = (TempArray(0))
+                    Catch ex As Microsoft.VisualBasic.FileIO.MalformedLineException
+                        f4.TextBox1.AppendText("Error Loading Kit File" & vbCrLf)
+                        Exit Sub
+                    End Try
+                    ' A blank field still advances Counter, so that slot keeps "Default.wav".
+                    If TempString <> "" Then
+                        f4.TextBox1.AppendText(Counter & " - " & TempString & vbCrLf) 'Show Kit file names in text box 1
+                        KitArray(Counter) = TempString
+                    Else
+                        MessageBox.Show("Error: Kit name is blank " & vbCrLf & TempString)
+                    End If
+                End While
+            End Using
         Catch myerror As Exception
             MessageBox.Show("Error: Cannot load drum kit file - " & KitFile & vbCrLf & myerror.Message)
             Exit Sub
         End Try
-        ' A Counter of 0 means the file held only the kit name line. An empty file leaves Counter
-        ' at -1, which passes this check, and the loop below then runs no times.
-        If Counter = 0 Then
+        ' A Counter of 0 means the file held only the kit name line, and -1 that it was empty.
+        If Counter <= 0 Then
             MessageBox.Show("Error: There are no samples in this kit " & vbCrLf & KitFile)
             LoadKitOn = False
             Exit Sub

@@ -155,28 +155,28 @@ Partial Public Class DrumForm1
         ' Starts at -1 so the first line, the header, lands in PatternArray(0).
         Counter = -1
         Try
-            Dim ReadPatternFile As Microsoft.VisualBasic.FileIO.TextFieldParser = My.Computer.FileSystem.OpenTextFieldParser _
+            Using ReadPatternFile As Microsoft.VisualBasic.FileIO.TextFieldParser = My.Computer.FileSystem.OpenTextFieldParser _
                 (PatternFile)
-            ReadPatternFile.TextFieldType = FileIO.FieldType.Delimited
-            ' The delimiter is the seven-character text chr(13), not a carriage return, so each
-            ' line normally comes back as one field holding the whole line.
-            ReadPatternFile.Delimiters = New String() {"chr(13)"}
-            ReadPatternFile.HasFieldsEnclosedInQuotes = False
-            While ReadPatternFile.EndOfData = False
-                Counter += 1
-                Try
-                    TempArray2 = ReadPatternFile.ReadFields()
-                    TempString2 = TempArray2(0)
-                Catch ex As Microsoft.VisualBasic.FileIO.MalformedLineException
-                    f4.TextBox1.AppendText("Error Loading Pattern File" & vbNewLine)
-                    Exit Sub
-                End Try
-                f4.TextBox1.AppendText(Counter & " - " & TempString2 & vbNewLine)
-                ' PatternArray must already be sized for every line in the file; an extra line
-                ' throws and the outer handler reports it.
-                PatternArray(Counter) = TempString2
-            End While
-            ReadPatternFile.Dispose()
+                ReadPatternFile.TextFieldType = FileIO.FieldType.Delimited
+                ' The delimiter is the seven-character text chr(13), not a carriage return, so each
+                ' line normally comes back as one field holding the whole line.
+                ReadPatternFile.Delimiters = New String() {"chr(13)"}
+                ReadPatternFile.HasFieldsEnclosedInQuotes = False
+                While ReadPatternFile.EndOfData = False
+                    Counter += 1
+                    Try
+                        TempArray2 = ReadPatternFile.ReadFields()
+                        TempString2 = TempArray2(0)
+                    Catch ex As Microsoft.VisualBasic.FileIO.MalformedLineException
+                        f4.TextBox1.AppendText("Error Loading Pattern File" & vbNewLine)
+                        Exit Sub
+                    End Try
+                    f4.TextBox1.AppendText(Counter & " - " & TempString2 & vbNewLine)
+                    ' PatternArray must already be sized for every line in the file; an extra line
+                    ' throws and the outer handler reports it.
+                    PatternArray(Counter) = TempString2
+                End While
+            End Using
         Catch ex As Exception
             MessageBox.Show("Error: Cannot Read pattern file - " & PatternFile & vbNewLine & ex.Message)
             Exit Sub
@@ -344,52 +344,52 @@ Partial Public Class DrumForm1
         f3.ListBoxSequence2.Items.Clear()
         ' Open Sequence File
         Try
-            Dim ReadSequenceFile As Microsoft.VisualBasic.FileIO.TextFieldParser = My.Computer.FileSystem.OpenTextFieldParser _
+            Using ReadSequenceFile As Microsoft.VisualBasic.FileIO.TextFieldParser = My.Computer.FileSystem.OpenTextFieldParser _
                 (SequenceFile)
-            ReadSequenceFile.TextFieldType = FileIO.FieldType.Delimited
-            ReadSequenceFile.Delimiters = New String() {"chr(13)"}
-            ReadSequenceFile.HasFieldsEnclosedInQuotes = False
-            While ReadSequenceFile.EndOfData = False
-                Counter += 1
-                Try
-                    TempArray = ReadSequenceFile.ReadFields()
-                    TempString = TempArray(0)
-                Catch ex As Microsoft.VisualBasic.FileIO.MalformedLineException
-                    f4.TextBox1.AppendText("Error Loading Sequence File" & vbNewLine)
-                    Exit Sub
-                End Try
+                ReadSequenceFile.TextFieldType = FileIO.FieldType.Delimited
+                ReadSequenceFile.Delimiters = New String() {"chr(13)"}
+                ReadSequenceFile.HasFieldsEnclosedInQuotes = False
+                While ReadSequenceFile.EndOfData = False
+                    Counter += 1
+                    Try
+                        TempArray = ReadSequenceFile.ReadFields()
+                        TempString = TempArray(0)
+                    Catch ex As Microsoft.VisualBasic.FileIO.MalformedLineException
+                        f4.TextBox1.AppendText("Error Loading Sequence File" & vbNewLine)
+                        Exit Sub
+                    End Try
 
-                If Counter = 0 Then
-                    ' Sequence File Name
-                    f3.ListBoxSequence0.Items.Add(TempString)
-                    f3.ListBoxSequence1.Items.Add(TempString)
-                    f3.ListBoxSequence2.Items.Add(TempString)
-                    SequenceDataArray = Split(TempString, ".")
-                    SequenceBPM = SequenceDataArray(0)
-                    SequenceBeatsPerMeasure = SequenceDataArray(1)
-                    ' Only the first three dot-separated parts are used. A non-numeric BPM or beat
-                    ' count throws, and the outer handler reports it.
-                    SequenceName = SequenceDataArray(2)
-
-                Else
-                    ' Patterns in Sequence  File Name
-                    PatternFile = SequencePath & TempString ' Get Pattern FileName for the Sequence File
-                    If My.Computer.FileSystem.FileExists(PatternFile) Then
-                        ReadPatternFile() ' Read Pattern File
-                        ' PatternArray(0) is the pattern header "BPM.Beats.Name".
-                        PatternFileArray = Split(PatternArray(0), ".") ' Get Pattern BPM, Beats and Name
-                        PatternBPM = PatternFileArray(0)
-                        PatternBeatsPerMeasure = PatternFileArray(1)
-                        PatternName = PatternFileArray(2)
-                        f3.ListBoxSequence0.Items.Add(PatternName)
+                    If Counter = 0 Then
+                        ' Sequence File Name
+                        f3.ListBoxSequence0.Items.Add(TempString)
                         f3.ListBoxSequence1.Items.Add(TempString)
-                        f3.ListBoxSequence2.Items.Add(SequencePath & TempString)
+                        f3.ListBoxSequence2.Items.Add(TempString)
+                        SequenceDataArray = Split(TempString, ".")
+                        SequenceBPM = SequenceDataArray(0)
+                        SequenceBeatsPerMeasure = SequenceDataArray(1)
+                        ' Only the first three dot-separated parts are used. A non-numeric BPM or beat
+                        ' count throws, and the outer handler reports it.
+                        SequenceName = SequenceDataArray(2)
+
                     Else
-                        MsgBox("Error: Pattern file not found" & vbNewLine & " FileName = " & PatternFile & vbNewLine & "Skipping this file")
+                        ' Patterns in Sequence  File Name
+                        PatternFile = SequencePath & TempString ' Get Pattern FileName for the Sequence File
+                        If My.Computer.FileSystem.FileExists(PatternFile) Then
+                            ReadPatternFile() ' Read Pattern File
+                            ' PatternArray(0) is the pattern header "BPM.Beats.Name".
+                            PatternFileArray = Split(PatternArray(0), ".") ' Get Pattern BPM, Beats and Name
+                            PatternBPM = PatternFileArray(0)
+                            PatternBeatsPerMeasure = PatternFileArray(1)
+                            PatternName = PatternFileArray(2)
+                            f3.ListBoxSequence0.Items.Add(PatternName)
+                            f3.ListBoxSequence1.Items.Add(TempString)
+                            f3.ListBoxSequence2.Items.Add(SequencePath & TempString)
+                        Else
+                            MsgBox("Error: Pattern file not found" & vbNewLine & " FileName = " & PatternFile & vbNewLine & "Skipping this file")
+                        End If
                     End If
-                End If
-            End While
-            ReadSequenceFile.Dispose()
+                End While
+            End Using
 
         Catch ex As Exception
             MessageBox.Show("Error: Cannot Read sequence file - " & SequenceFile & vbNewLine & ex.Message)
