@@ -12,10 +12,7 @@ Partial Public Class DrumForm1
     ''' 200 and beats per measure within 1 to 4. For example, 195 plus 10 is clamped to 200.
     ''' </summary>
     Private Sub f2_AdjustBPM() Handles f2.AdjustBPM
-        Dim BPMButtonTag As String
-        BPMButtonTag = f2.BPMButtonTag
-
-        Select Case BPMButtonTag
+        Select Case f2.BPMButtonTag
 
             Case "1"   'buttonBeatsPerMinuteMinus10.tag = 1
                 BPM = BPM - 10
@@ -389,21 +386,21 @@ Partial Public Class DrumForm1
         For Each ctl In Me.Controls 'for each none visible item am i missing something
             ReDim Preserve ControlStates1(Counter + 1)
             Counter += 1
-            ControlStates1(Counter) = ctl.Name.ToString & "." & ctl.Enabled.ToString
+            ControlStates1(Counter) = ctl.Name & "." & ctl.Enabled.ToString
         Next
 
         Counter = -1
         For Each ctl In Me.f2.Controls 'for each none visible item am i missing something
             ReDim Preserve ControlStates2(Counter + 1)
             Counter += 1
-            ControlStates2(Counter) = ctl.Name.ToString & "." & ctl.Enabled.ToString
+            ControlStates2(Counter) = ctl.Name & "." & ctl.Enabled.ToString
         Next
 
         Counter = -1
         For Each ctl In Me.f3.Controls 'for each none visible item am i missing something
             ReDim Preserve ControlStates3(Counter + 1)
             Counter += 1
-            ControlStates3(Counter) = ctl.Name.ToString & "." & ctl.Enabled.ToString
+            ControlStates3(Counter) = ctl.Name & "." & ctl.Enabled.ToString
         Next
 
     End Sub
@@ -593,7 +590,7 @@ Partial Public Class DrumForm1
 
         For Each ctl As Control In Me.Controls ' this sub turns of all controls and the ones where the oposite is required will be handles at the begining of this module
             If TypeOf ctl Is Label Then
-                CType(ctl, Label).Enabled = True
+                ctl.Enabled = True
             Else
                 ctl.Enabled = False
             End If
@@ -605,7 +602,7 @@ Partial Public Class DrumForm1
 
         For Each ctl As Control In Me.f3.Controls
             If TypeOf ctl Is Label Then
-                CType(ctl, Label).Enabled = True
+                ctl.Enabled = True
             Else
                 ctl.Enabled = False
             End If

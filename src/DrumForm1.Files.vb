@@ -41,7 +41,7 @@ Partial Public Class DrumForm1
 
         If SaveKitFileDialog.ShowDialog() = DialogResult.OK Then
             Try
-                KitFile = SaveKitFileDialog.FileName.ToString()
+                KitFile = SaveKitFileDialog.FileName
                 FileData = ""
                 ' The upper bound is inclusive. Empty entries are skipped, so blank slots do not
                 ' keep their position in the saved file.
@@ -107,7 +107,7 @@ Partial Public Class DrumForm1
 
         If LoadPatternDialog.ShowDialog() = DialogResult.OK Then
             Try
-                PatternFile = LoadPatternDialog.FileName.ToString()
+                PatternFile = LoadPatternDialog.FileName
                 PatternFile2 = System.IO.Path.GetFileName(LoadPatternDialog.FileName)
             Catch ex As Exception
                 MessageBox.Show("Error: Cannot read drum pattern file - " & PatternFile & vbNewLine & ex.Message)
@@ -212,7 +212,7 @@ Partial Public Class DrumForm1
         If SavePatternDialog.ShowDialog() = DialogResult.OK Then
             Dim fileData1 As String
             Try
-                PatternFile = SavePatternDialog.FileName.ToString()
+                PatternFile = SavePatternDialog.FileName
                 fileData1 = ""
                 PatternArraylength = PatternArray.GetUpperBound(0)
                 For i As Integer = 0 To PatternArraylength
@@ -254,7 +254,7 @@ Partial Public Class DrumForm1
         LoadSequenceDialog.Title = "Load a Sequence file"
         If LoadSequenceDialog.ShowDialog() = DialogResult.OK Then
             Try
-                SequenceFile = LoadSequenceDialog.FileName.ToString()
+                SequenceFile = LoadSequenceDialog.FileName
                 ' The trailing "\" lets pattern file names be appended directly when the sequence
                 ' is read.
                 SequencePath = System.IO.Path.GetDirectoryName(LoadSequenceDialog.FileName) & "\"
@@ -416,7 +416,7 @@ Partial Public Class DrumForm1
 
         If SequenceDialog.ShowDialog() = DialogResult.OK Then
             Try
-                SequenceFile = SequenceDialog.FileName.ToString()
+                SequenceFile = SequenceDialog.FileName
                 SequencePath = System.IO.Path.GetDirectoryName(SequenceDialog.FileName) & "\"
                 f4.TextBox1.Text = ""
                 ' Create Pattern File for All Patterns in Sequence

@@ -11,7 +11,7 @@ Partial Public Class DrumForm1
 
         ' Plays the pattern on a loop until cancelled. Each step is timed off StopWatch1, and each
         ' pattern string sets that step's volume for all nine channels.
-        Dim I As Object
+        Dim I As Integer
         ' Timing state is reset on every run, so the first step falls one MSTicks after the
         ' stopwatch starts.
         Counter = 0
@@ -47,49 +47,49 @@ Partial Public Class DrumForm1
                 If Val(SequencePatternDataArray(0)) > 0 Then ' Playback lines 1-9 from the array - build array that controls each filled in cell and only plays a note per cell
                     ' The step value scales the channel's master volume, and 5 gives the full
                     ' master level. For example, 3 with a master of 0.8 gives 3 / 5 × 0.8 = 0.48.
-                    Volume1 = CSng((Val(SequencePatternDataArray(0))) / 5 * (Ch1MasterVolume))
+                    Volume1 = Val(SequencePatternDataArray(0)) / 5 * Ch1MasterVolume
                     Bass.BASS_ChannelSetAttribute(PlayChannel1, BASSAttribute.BASS_ATTRIB_VOL, Volume1)
                     ' Restart True plays the sample from its beginning, so a new hit on a channel
                     ' that is still sounding cuts off the earlier hit.
                     Bass.BASS_ChannelPlay(PlayChannel1, True)
                 End If
                 If Val(SequencePatternDataArray(1)) > 0 Then
-                    Volume1 = CSng((Val(SequencePatternDataArray(1))) / 5 * (Ch2MasterVolume))
+                    Volume1 = Val(SequencePatternDataArray(1)) / 5 * Ch2MasterVolume
                     Bass.BASS_ChannelSetAttribute(PlayChannel2, BASSAttribute.BASS_ATTRIB_VOL, Volume1)
                     Bass.BASS_ChannelPlay(PlayChannel2, True)
                 End If
                 If Val(SequencePatternDataArray(2)) > 0 Then
-                    Volume1 = CSng((Val(SequencePatternDataArray(2))) / 5 * (Ch3MasterVolume))
+                    Volume1 = Val(SequencePatternDataArray(2)) / 5 * Ch3MasterVolume
                     Bass.BASS_ChannelSetAttribute(PlayChannel3, BASSAttribute.BASS_ATTRIB_VOL, Volume1)
                     Bass.BASS_ChannelPlay(PlayChannel3, True)
                 End If
                 If Val(SequencePatternDataArray(3)) > 0 Then
-                    Volume1 = CSng((Val(SequencePatternDataArray(3))) / 5 * (Ch4MasterVolume))
+                    Volume1 = Val(SequencePatternDataArray(3)) / 5 * Ch4MasterVolume
                     Bass.BASS_ChannelSetAttribute(PlayChannel4, BASSAttribute.BASS_ATTRIB_VOL, Volume1)
                     Bass.BASS_ChannelPlay(PlayChannel4, True)
                 End If
                 If Val(SequencePatternDataArray(4)) > 0 Then
-                    Volume1 = CSng((Val(SequencePatternDataArray(4))) / 5 * (Ch5MasterVolume))
+                    Volume1 = Val(SequencePatternDataArray(4)) / 5 * Ch5MasterVolume
                     Bass.BASS_ChannelSetAttribute(PlayChannel5, BASSAttribute.BASS_ATTRIB_VOL, Volume1)
                     Bass.BASS_ChannelPlay(PlayChannel5, True)
                 End If
                 If Val(SequencePatternDataArray(5)) > 0 Then
-                    Volume1 = CSng((Val(SequencePatternDataArray(5))) / 5 * (Ch6MasterVolume))
+                    Volume1 = Val(SequencePatternDataArray(5)) / 5 * Ch6MasterVolume
                     Bass.BASS_ChannelSetAttribute(PlayChannel6, BASSAttribute.BASS_ATTRIB_VOL, Volume1)
                     Bass.BASS_ChannelPlay(PlayChannel6, True)
                 End If
                 If Val(SequencePatternDataArray(6)) > 0 Then
-                    Volume1 = CSng((Val(SequencePatternDataArray(6))) / 5 * (Ch7MasterVolume))
+                    Volume1 = Val(SequencePatternDataArray(6)) / 5 * Ch7MasterVolume
                     Bass.BASS_ChannelSetAttribute(PlayChannel7, BASSAttribute.BASS_ATTRIB_VOL, Volume1)
                     Bass.BASS_ChannelPlay(PlayChannel7, True)
                 End If
                 If Val(SequencePatternDataArray(7)) > 0 Then
-                    Volume1 = CSng((Val(SequencePatternDataArray(7))) / 5 * (Ch8MasterVolume))
+                    Volume1 = Val(SequencePatternDataArray(7)) / 5 * Ch8MasterVolume
                     Bass.BASS_ChannelSetAttribute(PlayChannel8, BASSAttribute.BASS_ATTRIB_VOL, Volume1)
                     Bass.BASS_ChannelPlay(PlayChannel8, True)
                 End If
                 If Val(SequencePatternDataArray(8)) > 0 Then
-                    Volume1 = CSng((Val(SequencePatternDataArray(8))) / 5 * (Ch9MasterVolume))
+                    Volume1 = Val(SequencePatternDataArray(8)) / 5 * Ch9MasterVolume
                     Bass.BASS_ChannelSetAttribute(PlayChannel9, BASSAttribute.BASS_ATTRIB_VOL, Volume1)
                     Bass.BASS_ChannelPlay(PlayChannel9, True)
                 End If
@@ -129,7 +129,7 @@ Partial Public Class DrumForm1
                 ' to the channel at once and kept as the master volume that scales every step
                 ' during playback.
                 Bass.BASS_ChannelSetAttribute(PlayChannel1, BASSAttribute.BASS_ATTRIB_VOL, (tbCH1Volume.Value / 100))
-                Ch1MasterVolume = tbCH1Volume.Value.ToString / 100
+                Ch1MasterVolume = tbCH1Volume.Value / 100
                 LabelCh1Volume.Text = "Volume: " & tbCH1Volume.Value.ToString & "%" ' update % slider value title
             Case 2 ' Channel 2
                 Bass.BASS_ChannelSetAttribute(PlayChannel2, BASSAttribute.BASS_ATTRIB_VOL, (tbCH2Volume.Value / 100))
@@ -232,7 +232,7 @@ Partial Public Class DrumForm1
             Try
                 ' The Try only guards reading the dialog's result; the sample file is not opened
                 ' here.
-                FileName1 = Sampleloader.FileName.ToString ''  Send filename to be opened 
+                FileName1 = Sampleloader.FileName ''  Send filename to be opened 
                 SamplePath = System.IO.Path.GetDirectoryName(Sampleloader.FileName) & "\"
                 Sampleloader.InitialDirectory = SamplePath
             Catch myerror As Exception
@@ -347,7 +347,7 @@ Partial Public Class DrumForm1
         Kitloader.Title = "Load a Drum Kit file"
         If Kitloader.ShowDialog() = DialogResult.OK Then
             Try
-                KitFile = Kitloader.FileName.ToString ''  Send filename to be opened 
+                KitFile = Kitloader.FileName ''  Send filename to be opened 
                 KitPath = System.IO.Path.GetDirectoryName(Kitloader.FileName) & "\"
                 Kitloader.InitialDirectory = KitPath
             Catch myerror As Exception

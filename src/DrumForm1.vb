@@ -1,4 +1,4 @@
-Imports un4seen.bass
+Imports Un4seen.Bass
 Imports System.IO
 Imports System.Text
 Imports System.Timers
