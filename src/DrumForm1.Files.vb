@@ -184,7 +184,7 @@ Partial Public Class DrumForm1
         f4.TextBox1.AppendText(vbNewLine)
         Dim chr46 As String = ""
         ' Builds 96 ".0" fields, so a filler row reads "CH7.0.0...".
-        For i As Integer = 0 To 95
+        For i As Integer = 0 To m_hits - 1
             chr46 = chr46 & ".0"
         Next
         ' Rows after the last line read, up to Channels inclusive, get an empty channel, so

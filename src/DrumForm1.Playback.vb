@@ -20,12 +20,12 @@ Partial Public Class DrumForm1
         Dim PatternExtension As String = ""
 
         ' Builds 96 ".0" fields, so each default channel line is "CHn" followed by 96 silent hits.
-        For i = 1 To 96
+        For i = 1 To m_hits
             PatternExtension = PatternExtension & ".0"
         Next
 
         'Setup each channel pattern array 
-        For i = 1 To 9
+        For i = 1 To Channels
             PatternArray(i) = "CH" & i & PatternExtension
             f4.TextBox1.AppendText(i & " - " & PatternArray(i) & vbCrLf)
         Next

@@ -387,7 +387,7 @@ Partial Public Class DrumForm1
         TempString = ""
         f4.TextBox1.Text = ""
         ' Slots the kit file does not fill keep "Default.wav".
-        For I As Integer = 0 To 9
+        For I As Integer = 0 To Channels
             KitArray(I) = "Default.wav"
         Next I
 

@@ -34,11 +34,9 @@ Partial Public Class DrumForm1
     Dim Tracks As Integer = 9
     Dim m_hits As Integer = 96
     ''' <summary>
-    ''' The bound is (9 * 96) - 1 = 863, giving 864 slots: one per hit for each of the 9 tracks. It
-    ''' uses the literal 96 rather than m_hits, so changing m_hits alone leaves these arrays the
-    ''' same size.
+    ''' The bound is (9 * 96) - 1 = 863, giving 864 slots: one per hit for each of the 9 tracks.
     ''' </summary>
-    Dim ArraySize As Integer = ((Tracks * 96) - 1)
+    Dim ArraySize As Integer = ((Tracks * m_hits) - 1)
     Dim m_volumes(ArraySize) As Integer
     Dim m_volumeBounds(ArraySize) As Rectangle
     Dim m_selected As Integer
