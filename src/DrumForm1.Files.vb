@@ -182,16 +182,16 @@ Partial Public Class DrumForm1
             Exit Sub
         End Try
         f4.TextBox1.AppendText(vbNewLine)
-        Dim chr46 As String = ""
+        Dim PatternExtension As String = ""
         ' Builds 96 ".0" fields, so a filler row reads "CH7.0.0...".
         For i As Integer = 0 To m_hits - 1
-            chr46 = chr46 & ".0"
+            PatternExtension = PatternExtension & ".0"
         Next
         ' Rows after the last line read, up to Channels inclusive, get an empty channel, so
         ' PatternArray needs an upper bound of at least Channels. A file of a header and three
         ' channel lines leaves Counter at 3 and fills rows 4 to Channels.
         For i As Integer = Counter + 1 To Channels
-            PatternArray(i) = "CH" & i & chr46
+            PatternArray(i) = "CH" & i & PatternExtension
             f4.TextBox1.AppendText(i & " - " & PatternArray(i) & vbNewLine)
         Next
     End Sub

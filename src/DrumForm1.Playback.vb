@@ -7,7 +7,7 @@ Imports Microsoft.VisualBasic
 Partial Public Class DrumForm1
     Inherits System.Windows.Forms.Form
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub DrumForm1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' set up the Bass sound output using default hardware playback device
         If (Not Bass.BASS_Init(-1, 44100, BASSInit.BASS_DEVICE_DEFAULT, Me.Handle)) Then
@@ -45,7 +45,7 @@ Partial Public Class DrumForm1
 
     End Sub
 
-    Private Sub Form1_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub DrumForm1_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' The sample is freed before BASS_Free, which releases the output device.
         Bass.BASS_SampleFree(Sample1)
         Bass.BASS_Stop()

@@ -36,7 +36,7 @@ Partial Class DrumForm3
         Me.ToolStripListBox = New System.Windows.Forms.ToolStripLabel
         Me.Label1 = New System.Windows.Forms.Label
         Me.ListBoxSequence1 = New System.Windows.Forms.ListBox
-        Me.Button1 = New System.Windows.Forms.Button
+        Me.ButtonClear = New System.Windows.Forms.Button
         Me.Label2 = New System.Windows.Forms.Label
         Me.ToolStrip1.SuspendLayout()
         Me.SuspendLayout()
@@ -165,15 +165,15 @@ Partial Class DrumForm3
         Me.ListBoxSequence1.TabStop = False
         Me.ListBoxSequence1.UseTabStops = False
         '
-        'Button1
+        'ButtonClear
         '
-        Me.Button1.ForeColor = System.Drawing.Color.Brown
-        Me.Button1.Location = New System.Drawing.Point(167, 275)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(92, 20)
-        Me.Button1.TabIndex = 421
-        Me.Button1.Text = "Clear Sequence"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.ButtonClear.ForeColor = System.Drawing.Color.Brown
+        Me.ButtonClear.Location = New System.Drawing.Point(167, 275)
+        Me.ButtonClear.Name = "ButtonClear"
+        Me.ButtonClear.Size = New System.Drawing.Size(92, 20)
+        Me.ButtonClear.TabIndex = 421
+        Me.ButtonClear.Text = "Clear Sequence"
+        Me.ButtonClear.UseVisualStyleBackColor = True
         '
         'Label2
         '
@@ -191,7 +191,7 @@ Partial Class DrumForm3
         Me.BackColor = System.Drawing.Color.DarkGray
         Me.ClientSize = New System.Drawing.Size(1105, 307)
         Me.Controls.Add(Me.Label2)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.ButtonClear)
         Me.Controls.Add(Me.ListBoxSequence1)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.ToolStrip1)
@@ -227,6 +227,6 @@ Partial Class DrumForm3
     Friend WithEvents ToolStripListBox As System.Windows.Forms.ToolStripLabel
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents ListBoxSequence1 As System.Windows.Forms.ListBox
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents ButtonClear As System.Windows.Forms.Button
     Friend WithEvents Label2 As System.Windows.Forms.Label
 End Class

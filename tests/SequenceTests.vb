@@ -61,7 +61,7 @@ Public Class SequenceTests
         Assert.Equal(File.ReadAllLines(Pattern1), File.ReadAllLines(Path.Combine(folder, "Pattern1.pat")))
         Assert.True(File.Exists(Path.Combine(folder, "Two.pat")))
 
-        Click(Ctl("Button1", F3))
+        Click(Ctl("ButtonClear", F3))
         Assert.Equal({"120.4.Load a sequence"}, Rows(0))
         Messages.Clear()
         Click(Ctl("ButtonLoadSequence", F2), Path.Combine(folder, "Song.seq"))
@@ -135,7 +135,7 @@ Public Class SequenceTests
                       "You cannot move this item down", "You cannot delete Item 0", "You cannot copy item 0",
                       "Please select an item in the Listbox"}, Messages)
 
-        Click(Ctl("Button1", F3))
+        Click(Ctl("ButtonClear", F3))
         Assert.Equal(1, Rows(0).Length)
         Assert.Equal(1, Rows(2).Length)
     End Sub
