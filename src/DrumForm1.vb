@@ -88,11 +88,7 @@ Partial Public Class DrumForm1
     Dim InitialSequenceDirectory As String = FolderPath + "Sequence\"
     Dim InitialSampleDirectory As String = FolderPath + "Samples\"
     Dim KitPath As String = FolderPath + "Kits\Default\"
-    ''' <summary>
-    ''' This spells out the path instead of using FolderPath, so changing FolderPath does not move
-    ''' the default kit.
-    ''' </summary>
-    Dim DefaultKit As String = ("..\Data\Kits\Default\Default.kit")
+    Dim DefaultKit As String = FolderPath + "Kits\Default\Default.kit"
     Dim DefaultPattern As String = FolderPath + "Patterns\Pattern1.pat"
  
     'Pattern and Kit file names and arrays
