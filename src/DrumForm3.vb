@@ -56,7 +56,7 @@ Public Class DrumForm3
     Private Sub ButtonDown_Click(sender As Object, e As EventArgs) Handles ButtonDown.Click
         RaiseEvent ListBoxDown()
     End Sub
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles ButtonClear.Click
+    Private Sub ButtonClear_Click(sender As Object, e As EventArgs) Handles ButtonClear.Click
         RaiseEvent ListBoxClear()
     End Sub
     ''' <summary>
